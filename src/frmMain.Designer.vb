@@ -102,6 +102,7 @@ Partial Class frmMain
         '
         'chkDelete
         '
+        Me.chkDelete.AutoCheck = False
         Me.chkDelete.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkDelete.Location = New System.Drawing.Point(288, 280)
         Me.chkDelete.Name = "chkDelete"
