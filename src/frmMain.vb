@@ -225,7 +225,7 @@ Public Class frmMain
 
         For I = 0 To lstURL.SelectedItems.Count - 1
             FileName = Me.lstURL.SelectedItems.Item(I)
-            RawFileName = ".html" : DOTPlace = Len(FileName)
+            RawFileName = String.Empty : DOTPlace = Len(FileName)
             Do Until DOTPlace < 1 OrElse (Mid(FileName, DOTPlace, 1) = "\" Or Mid(FileName, DOTPlace, 1) = "/")
                 RawFileName = Mid(FileName, DOTPlace, 1) & RawFileName
                 DOTPlace = DOTPlace - 1
