@@ -35,7 +35,15 @@ Module File_Extensions
         Public Name As String
     End Structure
 
+    ''' <summary>
+    ''' With NewRecord a new record is made after the last one; the record made or given is blanked.
+    ''' </summary>
     Public Sub InitializeData(ByVal NewRecord As Boolean, Optional ByVal Index As Integer = 0)
+        If NewRecord = True Then
+            EXT_DIAG.UBound = EXT_DIAG.UBound + 1
+            Index = CInt(EXT_DIAG.UBound)
+        End If
+        EXTD(Index).Name = String.Empty
     End Sub
 
     ''' <summary>
