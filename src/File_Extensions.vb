@@ -82,7 +82,8 @@ Module File_Extensions
             With EXTD(CInt(EXT_DIAG.UBound))
                 Select Case e
                     Case 1
-                        .Name = Arr(CInt(Index))
+                        ' An empty name is skipped, so it does not overwrite the previous record's.
+                        If Arr(CInt(Index)) <> String.Empty Then .Name = Arr(CInt(Index))
                     Case 2
                         e = 0
                 End Select
@@ -164,6 +165,7 @@ Module File_Extensions
     Public Sub DeleteRecord(ByVal RecordIndex As Double)
         Dim N As Double
 
+        Counter.DeleteRecord = Counter.DeleteRecord + 1
         If RecordIndex = EXT_DIAG.UBound Then GoTo NoShift_1
 
         For N = RecordIndex To EXT_DIAG.UBound - 1

@@ -26,8 +26,9 @@ Public Class frmMain
 
         ' DELETE ANY FILES WE FIND.
         For Each DependencyFile_INFO In DependencyFolder_INFO.GetFiles
-            ' Names are stored from index 1, and this local array holds up to 99.
+            ' Names are stored from index 1; the local array grows past 99 when more files are found.
             FileCtr = FileCtr + 1 ' Dimension the array of files found in the folder and save the names of the targets to be deleted.
+            If FileCtr > UBound(MovieHTML_Name) Then ReDim Preserve MovieHTML_Name(FileCtr)
             MovieHTML_Name(FileCtr) = DependencyFile_INFO.FullName
         Next
         ' Files found at start are handed to DeleteFile only once there are 20 or more; fewer are
@@ -126,8 +127,13 @@ Public Class frmMain
         End If
 
         If rbHyperLink.Checked = True Then
-            ' Fetch the source code from the link provided.
-            UserTextSourceUPPER = Inet.OpenURL(txtSource.Text)
+            ' Fetch the source code from the link provided; a link that can't be fetched, such as one
+            ' still being typed, gives no source.
+            Try
+                UserTextSourceUPPER = Inet.OpenURL(txtSource.Text)
+            Catch
+                UserTextSourceUPPER = String.Empty
+            End Try
         ElseIf rbSource.Checked = True Then
             ' Use the source code provided by the user.
             UserTextSourceUPPER = Trim(txtSource.Text)
@@ -289,7 +295,8 @@ Public Class frmMain
         MovieHTML_Count = MovieHTML_Count + 1
         ' One page is written per click, named with a random number from 1 to 9999. The name is
         ' appended straight to the directory path, so that path must end in a separator. Names are
-        ' kept from index 1.
+        ' kept from index 1, and the array grows past 99 when more pages are written.
+        If MovieHTML_Count > UBound(MovieHTML_Name) Then ReDim Preserve MovieHTML_Name(MovieHTML_Count)
         MovieHTML_Name(MovieHTML_Count) = PROGRAM.HTMLDirectory & "Get_Movie_" & RandomNumber(1, 9999) & ".html"
 
         Save_DataTextFile(MovieHTML_Name(MovieHTML_Count), FileSource)

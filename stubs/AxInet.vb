@@ -1,6 +1,6 @@
 ' Stand-in for the Internet Transfer ActiveX control (AxInetCtlsObjects.AxInet), which has no
 ' COM host here. It is invisible at run time, as the real control is, keeps no OCX state, and
-' OpenURL downloads the page with System.Net.WebClient.
+' OpenURL downloads the page with System.Net.WebClient; a failed fetch raises its error.
 Namespace AxInetCtlsObjects
 
     Public Class AxInet
@@ -19,15 +19,10 @@ Namespace AxInetCtlsObjects
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
 
-        ' Gives the page's text, or String.Empty when the fetch fails.
         Public Function OpenURL(ByVal URL As String) As String
-            Try
-                Using Client As New System.Net.WebClient()
-                    Return Client.DownloadString(URL)
-                End Using
-            Catch ex As Exception
-                Return String.Empty
-            End Try
+            Using Client As New System.Net.WebClient()
+                Return Client.DownloadString(URL)
+            End Using
         End Function
 
     End Class

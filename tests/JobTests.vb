@@ -107,6 +107,12 @@ Public Class JobTests
         Assert.True(Main.rbHyperLink.Checked)
         Assert.Equal(New String() {"http://127.0.0.1/v/two.wmv", "http://127.0.0.1/v/one.mpg"}, Main.lstURL.Items.Cast(Of String)())
         Assert.True(Main.lnkCreate.Enabled)
+
+        ' The server is gone, so this fetch fails: nothing is listed and the form is usable again.
+        Main.txtSource.Text = Url & "?again"
+        Assert.Equal(New String() {"<NO MOVIE LINKS/EXTENSIONS FOUND!!!>"}, Main.lstURL.Items.Cast(Of String)())
+        Assert.False(Main.lnkCreate.Enabled)
+        Assert.True(Main.Enabled)
     End Sub
 
     <Fact>
