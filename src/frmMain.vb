@@ -84,9 +84,9 @@ Public Class frmMain
 #Region " On Change Of Source "
     ' Source code has been typed into the textbox.
     Private Sub txtSource_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSource.TextChanged
-        Dim FileExtension, FoundMovie, PhoneExt_STR, URL As String
-        Dim FoundExtension, FoundMovieCount As Boolean
-        Dim CHR_INDEX As Double, CHR_END As Double, i As Integer, PhoneExt_CHR As Integer
+        Dim FileExtension, MovieExt_STR, URL As String
+        Dim FoundMovie As Boolean
+        Dim CHR_INDEX As Double, MovieExt_INDEX As Integer
         Dim UserTextSource As String, UserTextSourceUPPER As String
 
         Const LESSTHAN = "<!--"
@@ -130,13 +130,13 @@ Public Class frmMain
             ' Fetch the source code from the link provided; a link that can't be fetched, such as one
             ' still being typed, gives no source.
             Try
-                UserTextSourceUPPER = Inet.OpenURL(txtSource.Text)
+                UserTextSource = Inet.OpenURL(txtSource.Text)
             Catch
-                UserTextSourceUPPER = String.Empty
+                UserTextSource = String.Empty
             End Try
         ElseIf rbSource.Checked = True Then
             ' Use the source code provided by the user.
-            UserTextSourceUPPER = Trim(txtSource.Text)
+            UserTextSource = Trim(txtSource.Text)
         Else
             MsgBox("Please choose Hyperlink or Source Code.", MsgBoxStyle.OKOnly Or MsgBoxStyle.Critical, "Error!")
             ' Flashes the two options until one is clicked; both option handlers stop this timer.
@@ -155,32 +155,32 @@ Public Class frmMain
         ' Every position of the text is tested against every kept extension, ignoring case. A link
         ' is listed once per occurrence, and the list is grouped by extension rather than by page
         ' order. Extensions are read from index 1.
-        For PhoneExt_CHR = 1 To EXT_DIAG.UBound
-            PhoneExt_STR = UCase(EXTD(PhoneExt_CHR).Name)
-            For CHR_INDEX = 1 To Len(UserTextSourceUPPER)
-                FileExtension = UCase(Mid(UserTextSourceUPPER, CHR_INDEX, Len(PhoneExt_STR)))
-                If PhoneExt_STR = FileExtension Then
+        For MovieExt_INDEX = 1 To EXT_DIAG.UBound
+            MovieExt_STR = UCase(EXTD(MovieExt_INDEX).Name)
+            For CHR_INDEX = 1 To Len(UserTextSource)
+                FileExtension = UCase(Mid(UserTextSource, CHR_INDEX, Len(MovieExt_STR)))
+                If MovieExt_STR = FileExtension Then
                     ' Passes the position of the extension's last character, so the returned link
                     ' ends exactly at the extension.
-                    URL = FetchEntireURL(UserTextSourceUPPER, CHR_INDEX + Len(PhoneExt_STR) - 1, FileExtension)
+                    URL = FetchEntireURL(UserTextSource, CHR_INDEX + Len(MovieExt_STR) - 1, FileExtension)
                     If URL = "-1" Then
-                        lstURL.Items.Add("<Could not resolve movie link> (" & PhoneExt_STR & ")")
+                        lstURL.Items.Add("<Could not resolve movie link> (" & MovieExt_STR & ")")
                     Else
                         lstURL.Items.Add(URL)
-                        FoundMovieCount = True
+                        FoundMovie = True
                     End If
                 End If
             Next
         Next
 
-        If FoundMovieCount = False Then
+        If FoundMovie = False Then
             lstURL.Items.Add("<NO MOVIE LINKS/EXTENSIONS FOUND!!!>")
             Beep()
         End If
 
         ' Only allow the linklabel to have access to the 
         ' "Create HTML code for Target" label if movies found.
-        lnkCreate.Enabled = FoundMovieCount
+        lnkCreate.Enabled = FoundMovie
 
         Me.Cursor = Cursors.Default
         Me.Enabled = True
