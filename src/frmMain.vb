@@ -188,8 +188,8 @@ Public Class frmMain
     End Sub
     ' Function FetchEntireURL
     Private Function FetchEntireURL(ByVal URL As String, ByVal Index As Double, ByVal Extension As String) As String
-        Dim DUMMY As String, HTTP_Found As Boolean, CHR_INDEX As Integer
-        DUMMY = URL
+        Dim OriginalURL As String, HTTP_Found As Boolean, CHR_INDEX As Integer
+        OriginalURL = URL
         URL = UCase(URL)
         HTTP_Found = False
         While CHR_INDEX < 250 And HTTP_Found = False And Index >= 1
@@ -197,7 +197,7 @@ Public Class frmMain
             If Mid(URL, Index, Len("HTTP://")) = "HTTP://" Then
                 HTTP_Found = True
             End If
-            FetchEntireURL = Mid(DUMMY, Index, 1) & FetchEntireURL
+            FetchEntireURL = Mid(OriginalURL, Index, 1) & FetchEntireURL
             Index = Index - 1
         End While
         If CHR_INDEX >= 250 Or CHR_INDEX = 0 Or HTTP_Found = False Then FetchEntireURL = "-1"
