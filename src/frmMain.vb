@@ -217,7 +217,7 @@ Public Class frmMain
 #Region " On Link Click, Create Our Movie HTML File "
     ' Create the source code to embed the movie into a webpage.
     Private Sub lnkCreate_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCreate.LinkClicked
-        Dim FileName, FileSource As String, DOTPlace As Integer, RawFileName As String, I As Integer
+        Dim FileName, FileSource As String, CharPlace As Integer, RawFileName As String, I As Integer
         Dim DisplayName As String
         ' With nothing selected, the alert label is shown and no page is written.
         If lstURL.SelectedItem = String.Empty Then
@@ -231,14 +231,12 @@ Public Class frmMain
 
         For I = 0 To lstURL.SelectedItems.Count - 1
             FileName = Me.lstURL.SelectedItems.Item(I)
-            RawFileName = String.Empty : DOTPlace = Len(FileName)
-            Do Until DOTPlace < 1 OrElse (Mid(FileName, DOTPlace, 1) = "\" Or Mid(FileName, DOTPlace, 1) = "/")
-                RawFileName = Mid(FileName, DOTPlace, 1) & RawFileName
-                DOTPlace = DOTPlace - 1
+            RawFileName = String.Empty : CharPlace = Len(FileName)
+            Do Until CharPlace < 1 OrElse (Mid(FileName, CharPlace, 1) = "\" Or Mid(FileName, CharPlace, 1) = "/")
+                RawFileName = Mid(FileName, CharPlace, 1) & RawFileName
+                CharPlace = CharPlace - 1
             Loop
-            DisplayName = RawFileName
-            RawFileName = RawFileName & ".html"
-            DisplayName = HtmlEncodeText(DisplayName)
+            DisplayName = HtmlEncodeText(RawFileName)
             ' Encoded only after the name is taken, so the slash search sees the raw link.
             FileName = HtmlEncodeText(FileName)
 
