@@ -71,7 +71,7 @@ Public Class frmMain
         objfrmMovieExt.ShowDialog()
     End Sub
 #Region " Radio button, form load; auto choose HyperLink & Dont allow deselection "
-    Private Sub chkDelete_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDelete.Click
+    Private Sub chkDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDelete.Click
         ' The box has AutoCheck off, so each click flips it here once; clicks while loading are ignored.
         If Form_Load = True Then Exit Sub
         If chkDelete.Checked = False Then
