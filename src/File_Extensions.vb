@@ -56,9 +56,9 @@ Module File_Extensions
 
         Counter.LoadData = Counter.LoadData + 1
         If BackupFile = False Then
-            EXT_DIAG.Buffer = CType(Read_DataTextFile(EXT_DIAG.File_01), String)
+            EXT_DIAG.Buffer = Read_DataTextFile(EXT_DIAG.File_01)
         Else
-            EXT_DIAG.Buffer = CType(Read_DataTextFile(EXT_DIAG.FileBackup), String)
+            EXT_DIAG.Buffer = Read_DataTextFile(EXT_DIAG.FileBackup)
         End If
 
         d = Get_FieldCount(EXT_DIAG.Buffer)
@@ -106,7 +106,7 @@ Module File_Extensions
     End Sub
 
     Public Sub SaveData(Optional ByVal BackupFile As Boolean = False)
-        Dim N As Double, M As Integer, K As Double
+        Dim N As Double, K As Double
 
         Counter.SaveData = Counter.SaveData + 1
 
@@ -121,11 +121,9 @@ Module File_Extensions
         ' this gives ".avi||.mov|", the layout LoadData reads back.
         EXT_DIAG.Buffer = String.Empty
         For N = EXT_DIAG.LBound To EXT_DIAG.UBound
-            M = CType(N, Integer)
-
-            With EXTD(M)
+            With EXTD(CInt(N))
                 EXT_DIAG.Buffer = EXT_DIAG.Buffer & .Name
-                For K = 2 To 2
+                For K = FileExtDiagnostics.LastDataField + 1 To FileExtDiagnostics.LastFillerField
                     EXT_DIAG.Buffer = EXT_DIAG.Buffer & "|"
                 Next K
             End With
