@@ -52,7 +52,7 @@ Module File_Extensions
     ''' </summary>
     Public Sub LoadData(Optional ByVal BackupFile As Boolean = False)
         Dim Arr() As String
-        Dim Index As Double, d As Double, e As Double
+        Dim Index As Double, FieldCount As Double, FieldPosition As Double
 
         Counter.LoadData = Counter.LoadData + 1
         If BackupFile = False Then
@@ -61,31 +61,30 @@ Module File_Extensions
             EXT_DIAG.Buffer = Read_DataTextFile(EXT_DIAG.FileBackup)
         End If
 
-        d = Get_FieldCount(EXT_DIAG.Buffer)
+        FieldCount = Get_FieldCount(EXT_DIAG.Buffer)
 
-        ReDim Arr(CInt(d))
+        ReDim Arr(CInt(FieldCount))
         ' Sized well past the loaded record count, so extensions added later have room without
         ' another ReDim.
-        ReDim EXTD(CInt(d / 2) + 9999)
+        ReDim EXTD(CInt(FieldCount / 2) + 9999)
 
         EXT_DIAG.LBound = 1
         EXT_DIAG.UBound = 0
 
         Sequential_Get_Field_String = EXT_DIAG.Buffer
-        For Index = 1 To d
+        For Index = 1 To FieldCount
             Arr(CInt(Index)) = Sequential_Get_Field()
-            ' e is the field position within a record: 1 for the name, 2 for the filler, then it
-            ' wraps to 0.
-            e = e + 1
-            If e = 1 And Arr(CInt(Index)) <> String.Empty Then EXT_DIAG.UBound = EXT_DIAG.UBound + 1
+            ' FieldPosition counts the fields of a record and wraps to 0 after its filler field.
+            FieldPosition = FieldPosition + 1
+            If FieldPosition = FileExtDiagnostics.LastDataField And Arr(CInt(Index)) <> String.Empty Then EXT_DIAG.UBound = EXT_DIAG.UBound + 1
 
             With EXTD(CInt(EXT_DIAG.UBound))
-                Select Case e
-                    Case 1
+                Select Case FieldPosition
+                    Case FileExtDiagnostics.LastDataField
                         ' An empty name is skipped, so it does not overwrite the previous record's.
                         If Arr(CInt(Index)) <> String.Empty Then .Name = Arr(CInt(Index))
-                    Case 2
-                        e = 0
+                    Case FileExtDiagnostics.LastFillerField
+                        FieldPosition = 0
                 End Select
             End With
         Next Index
