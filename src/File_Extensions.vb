@@ -11,7 +11,7 @@ Module File_Extensions
     End Structure
 
     Public EXT_DIAG As FileExtDiagnostics
-    Public EXTD(99) As FileExtData
+    Public EXTD(FileExtDiagnostics.UBoundMax) As FileExtData
     Public ExecuteSave As Boolean = True
 
     Public Structure FileExtDiagnostics
